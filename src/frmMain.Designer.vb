@@ -163,6 +163,7 @@ Partial Class frmMain
         '
         'btnFlip
         '
+        Me.btnFlip.BackColor = System.Drawing.SystemColors.Control
         Me.btnFlip.Location = New System.Drawing.Point(145, 6)
         Me.btnFlip.Name = "btnFlip"
         Me.btnFlip.Size = New System.Drawing.Size(62, 23)
@@ -172,6 +173,7 @@ Partial Class frmMain
         '
         'btnMirror
         '
+        Me.btnMirror.BackColor = System.Drawing.SystemColors.Control
         Me.btnMirror.Location = New System.Drawing.Point(211, 6)
         Me.btnMirror.Name = "btnMirror"
         Me.btnMirror.Size = New System.Drawing.Size(82, 23)
@@ -181,6 +183,7 @@ Partial Class frmMain
         '
         'btnRotate
         '
+        Me.btnRotate.BackColor = System.Drawing.SystemColors.Control
         Me.btnRotate.Location = New System.Drawing.Point(297, 6)
         Me.btnRotate.Name = "btnRotate"
         Me.btnRotate.Size = New System.Drawing.Size(56, 23)
@@ -238,6 +241,7 @@ Partial Class frmMain
         'btnCLR
         '
         Me.btnCLR.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnCLR.BackColor = System.Drawing.SystemColors.Control
         Me.btnCLR.Location = New System.Drawing.Point(808, 6)
         Me.btnCLR.Name = "btnCLR"
         Me.btnCLR.Size = New System.Drawing.Size(39, 23)
@@ -275,6 +279,7 @@ Partial Class frmMain
         'btnImport
         '
         Me.btnImport.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnImport.BackColor = System.Drawing.SystemColors.Control
         Me.btnImport.Location = New System.Drawing.Point(610, 6)
         Me.btnImport.Name = "btnImport"
         Me.btnImport.Size = New System.Drawing.Size(75, 23)
@@ -285,6 +290,7 @@ Partial Class frmMain
         'btnInfo
         '
         Me.btnInfo.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnInfo.BackColor = System.Drawing.SystemColors.Control
         Me.btnInfo.Location = New System.Drawing.Point(853, 6)
         Me.btnInfo.Name = "btnInfo"
         Me.btnInfo.Size = New System.Drawing.Size(20, 23)

@@ -258,7 +258,8 @@ Public Class frmMain
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-
+        ' Mono draws Panel1 over the code view until the code view is restacked on top.
+        CodeTextBox.BringToFront()
 
         ' Seed polygon.
         Dots = PointPlus(Dots, New Point(26, 65))

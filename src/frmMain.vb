@@ -502,7 +502,7 @@ Public Class frmMain
 
                                     Pos = SplitLines(I).IndexOf(" ")
                                     SplitLines(I) = TheRemainderOf(SplitLines(I), Pos)
-                                    MyLine &= ", " & (Dots(PointCounter).Y + CodeOffsetY).ToString
+                                    MyLine &= (Dots(PointCounter).Y + CodeOffsetY).ToString
                                     MyLine &= Mid(SplitLines(I), 1, SplitLines(I).Length)
 
 
@@ -683,6 +683,9 @@ Public Class frmMain
                                 'RECONSTRUCT x POINT MATH
 
                                 Pos = SplitLines(I).IndexOf(" ")
+                                If PointCounter > -1 Then Dots = PointPlus(Dots, New Point(0, 0))
+                                PointCounter = PointCounter + 1
+                                Dots(PointCounter).X = Mid(SplitLines(I), 1, Pos)
                                 SplitLines(I) = TheRemainderOf(SplitLines(I), Pos)
                                 MyLine &= Dots(PointCounter).X.ToString
 
@@ -703,8 +706,9 @@ Public Class frmMain
                             If SplitLines(I).IndexOf(" ") > 0 Then
 
                                 Pos = SplitLines(I).IndexOf(" ")
+                                Dots(PointCounter).Y = Mid(SplitLines(I), 1, Pos)
                                 SplitLines(I) = TheRemainderOf(SplitLines(I), Pos)
-                                MyLine &= ", " & Dots(PointCounter).Y.ToString
+                                MyLine &= Dots(PointCounter).Y.ToString
                                 MyLine &= Mid(SplitLines(I), 1, SplitLines(I).Length)
 
 

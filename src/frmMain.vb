@@ -367,9 +367,9 @@ Public Class frmMain
             Next
 
             ' Reflects Y within the bounding box. Example: Y from 61 to 344 has a span of 283 and
-            ' a half of 141.5. CInt rounds to 142, so MidPoint = 203, and the mismatch sets XTra =
-            ' 1. Then 344 maps to 61 and 61 maps to 344.
-            MidPoint = CInt((MaxY - MinY) / 2) + MinY
+            ' a half of 141.5. Math.Ceiling rounds it up to 142, so MidPoint = 203, and the
+            ' mismatch sets XTra = 1. Then 344 maps to 61 and 61 maps to 344.
+            MidPoint = Math.Ceiling((MaxY - MinY) / 2) + MinY
             If MidPoint <> (((MaxY - MinY) / 2) + MinY) Then XTra = 1
             For Counter = 0 To Dots.Length - 1          'Flip all of the Dots
                 If Dots(Counter).Y > MidPoint Then
@@ -776,7 +776,7 @@ Public Class frmMain
             Next
 
             ' Same reflection as the flip, applied to X.
-            MidPoint = CInt((MaxX - MinX) / 2) + MinX
+            MidPoint = Math.Ceiling((MaxX - MinX) / 2) + MinX
             If MidPoint <> (((MaxX - MinX) / 2) + MinX) Then XTra = 1
             For Counter = 0 To Dots.Length - 1          'Flip all of the Dots
                 If Dots(Counter).X > MidPoint Then

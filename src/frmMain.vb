@@ -162,7 +162,8 @@ Public Class frmMain
                             ' about three screen pixels. At SF = 1 a gap of 0 to 2 units counts as
                             ' a hit. From SF = 3 up, only an exact match on the rounded cursor
                             ' counts.
-                            If Math.Abs(CInt((MSX / SF) + (LeftPix / SF)) - Dots(I).X) < (3 / SF) And Math.Abs(CInt((MSY / SF) + (TopPix / SF)) - Dots(I).Y) < (3 / SF) Then
+                            ' During a drag only the dragged vertex is tested, so it keeps the drag.
+                            If Math.Abs(CInt((MSX / SF) + (LeftPix / SF)) - Dots(I).X) < (3 / SF) And Math.Abs(CInt((MSY / SF) + (TopPix / SF)) - Dots(I).Y) < (3 / SF) And (AmDraggingDot = False Or I = ActiveDot) Then
 
                                 TempBrush.Color = Color.Red
                                 OnADot = True
@@ -316,6 +317,8 @@ Public Class frmMain
 
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged
         SF = Convert.ToInt32(NumericUpDown1.Value)
+        TopPix = Vert.Value * SF
+        LeftPix = Horz.Value * SF
         PIX.Refresh()
     End Sub
 

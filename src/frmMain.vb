@@ -105,11 +105,6 @@ Public Class frmMain
 
         Dim TempDotsCollection() As Point                 'Array with adjusted offsets for active point
 
-        Dim ProxDotX As Integer = 0                     'Vars for comparing current mouse position to polygon points
-        Dim ProxDotY As Integer = 0
-        Dim RenderDotX As Integer = 0                   'Vars for xy rendering offsets
-        Dim RenderDotY As Integer = 0
-
         ' OnADot and ActiveDot are only worked out here. MouseDown relies on the result of the
         ' last paint, which MouseMove forces through Refresh.
         OnADot = False
@@ -151,9 +146,6 @@ Public Class frmMain
 
                     'Draw polygon points and see if animation is necessary at current point
                     For I As Integer = 0 To Dots.Length - 1
-
-                        RenderDotX = Dots(I).X - 3
-                        RenderDotY = Dots(I).Y - 3
 
                         Dim TempBrush As New SolidBrush(Color.Yellow)
                         Try
@@ -406,9 +398,7 @@ Public Class frmMain
             Dim SplitLines() As String
             Dim CodeString As String = Trim(CodeTextBox.Text)
             Dim MyLine As String = ""
-            Dim TestLine As String = ""
             Dim Pos As Integer = 0
-            Dim DPL As Integer = 0
             Dim PointCounter As Integer = 0
 
             Try
@@ -595,9 +585,7 @@ Public Class frmMain
         Dim SplitLines() As String
         Dim CodeString As String = Trim(CodeTextBox.Text)
         Dim MyLine As String = ""
-        Dim TestLine As String = ""
         Dim Pos As Integer = 0
-        Dim DPL As Integer = 0
         Dim PointCounter As Integer = -1
 
 
@@ -803,8 +791,6 @@ Public Class frmMain
         Dim MaxX As Integer = 0
         Dim MinX As Integer = 0
         Dim MinY As Integer = 0
-        Dim PrevCalc As Integer = 0
-        Dim PrevCalc2 As Integer = 0
         Dim Temp As Integer = 0
         Dim Temp2 As Integer = 0
         Dim Counter As Integer = 0

@@ -308,7 +308,7 @@ Public Class frmMain
 
 
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged
-        SF = Convert.ToInt32(NumericUpDown1.Value)
+        SF = NumericUpDown1.Value
         TopPix = Vert.Value * SF
         LeftPix = Horz.Value * SF
         PIX.Refresh()
@@ -329,16 +329,14 @@ Public Class frmMain
     End Sub
 
     Private Sub Vert_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles Vert.Scroll
-        Dim TempVal As Integer = Vert.Value
         ' The scroll range 0 to 1200 is in polygon units and is stored as screen pixels at the
         ' current zoom.
-        TopPix = TempVal * SF
+        TopPix = Vert.Value * SF
         PIX.Refresh()
     End Sub
 
     Private Sub Horz_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles Horz.Scroll
-        Dim TempVal As Integer = Horz.Value
-        LeftPix = TempVal * SF
+        LeftPix = Horz.Value * SF
         PIX.Refresh()
     End Sub
 
@@ -931,14 +929,14 @@ Public Class frmMain
         ' right and is turned into 180 to 360 when C lies to the left.
         Ax = Bx : Ay = -99999
 
-        b = CSng(Math.Sqrt((Bx - Cx) ^ 2 + (By - Cy) ^ 2))
-        c = CSng(Math.Sqrt((Ax - Cx) ^ 2 + (Ay - Cy) ^ 2))
-        A = CSng(Math.Sqrt((Ax - Bx) ^ 2 + (Ay - By) ^ 2))
+        b = Math.Sqrt((Bx - Cx) ^ 2 + (By - Cy) ^ 2)
+        c = Math.Sqrt((Ax - Cx) ^ 2 + (Ay - Cy) ^ 2)
+        A = Math.Sqrt((Ax - Bx) ^ 2 + (Ay - By) ^ 2)
 
         ' Law of cosines at B: cos = (AB² + BC² - AC²) / (2 * AB * BC), written here with
         ' numerator and denominator both negated. The result is in radians until the next line.
         A = Acos((c ^ 2 - b ^ 2 - A ^ 2) / ((-2 * b * A)))
-        A = CSng(A * (180 / 3.141592))
+        A = A * (180 / 3.141592)
 
         ' C directly below B is forced to exactly 180.
         If Bx = Cx And By < Cy Then A = 180
@@ -962,12 +960,12 @@ Public Class frmMain
 
         Ax = Bx : Ay = -99999
 
-        b = CSng(Math.Sqrt((Bx - Cx) ^ 2 + (By - Cy) ^ 2))
-        c = CSng(Math.Sqrt((Ax - Cx) ^ 2 + (Ay - Cy) ^ 2))
-        A = CSng(Math.Sqrt((Ax - Bx) ^ 2 + (Ay - By) ^ 2))
+        b = Math.Sqrt((Bx - Cx) ^ 2 + (By - Cy) ^ 2)
+        c = Math.Sqrt((Ax - Cx) ^ 2 + (Ay - Cy) ^ 2)
+        A = Math.Sqrt((Ax - Bx) ^ 2 + (Ay - By) ^ 2)
 
         A = Acos((c ^ 2 - b ^ 2 - A ^ 2) / ((-2 * b * A)))
-        A = CSng(A * (180 / 3.141592))
+        A = A * (180 / 3.141592)
 
         If Bx = Cx And By < Cy Then A = 180
 

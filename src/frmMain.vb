@@ -232,8 +232,8 @@ Public Class frmMain
             End If
 
             'Establish a value in the Y asix for the active point so the arrow can be places next to it.
-            Dim OAP1 As Point = CodeTextBox.GetPositionFromCharIndex(0)
-            Dim Top As Integer = OAP1.Y
+            Dim FirstCharPosition As Point = CodeTextBox.GetPositionFromCharIndex(0)
+            Dim Top As Integer = FirstCharPosition.Y
 
             ' The arrow is placed one code line per point index, measured from the first
             ' character's position, which turns negative as the box scrolls. It is hidden once
@@ -315,9 +315,9 @@ Public Class frmMain
     End Sub
 
     Private Sub btnCLR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCLR.Click
-        Dim MyLine As MsgBoxResult
-        MyLine = MsgBox("Todos os pontos serão removidos..." & vbCrLf & vbCrLf & "Confirma ?", MsgBoxStyle.YesNo)
-        If MyLine = MsgBoxResult.Yes Then
+        Dim Reply As MsgBoxResult
+        Reply = MsgBox("Todos os pontos serão removidos..." & vbCrLf & vbCrLf & "Confirma ?", MsgBoxStyle.YesNo)
+        If Reply = MsgBoxResult.Yes Then
             CodeTextBox.Text = ""
             ' This leaves one vertex at (0, 0), not an empty array. The first right click after
             ' clearing already makes two points, and the text is emptied first so those two points
@@ -976,12 +976,12 @@ Public Class frmMain
     End Function
 
     Function Acos(ByVal X As Single) As Single
-        On Error GoTo L0
+        On Error GoTo AcosError
         ' acos(x) = atan(-x / sqrt(1 - x²)) + pi/2, since 2 * Atan(1) is pi/2. At x exactly 1 or
         ' -1 the double division yields an infinity rather than an error, which gives 0 or pi.
         Acos = Math.Atan(-X / Math.Sqrt(-X * X + 1)) + 2 * Math.Atan(1)
         Exit Function
-L0:
+AcosError:
         Acos = 1.0E-20
     End Function
 
